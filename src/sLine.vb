@@ -381,7 +381,7 @@ Public Class sLine
             prc_PosicionaMe()
         End Set
     End Property
-    <ComponentModel.DefaultValue(0), ComponentModel.RefreshPropertiesAttribute(ComponentModel.RefreshProperties.All), ComponentModel.Category("Apariencia"), ComponentModel.Description("Obtiene o establece el color del borde del control")> _
+    <ComponentModel.DefaultValue(GetType(System.Drawing.Color), "Silver"), ComponentModel.RefreshPropertiesAttribute(ComponentModel.RefreshProperties.All), ComponentModel.Category("Apariencia"), ComponentModel.Description("Obtiene o establece el color del borde del control")> _
     Public Property BorderColor() As System.Drawing.Color
         Get
             Return BackColor
